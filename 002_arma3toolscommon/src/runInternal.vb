@@ -1,0 +1,7 @@
+''' <summary>
+''' Declares no members.
+''' </summary>
+Public Class runInternal
+
+
+End Class
