@@ -87,14 +87,14 @@ Public Class iniOperations
         Try
 
             ' A missing section or key yields the default "", so callers get an empty string, not
-            ' Nothing.
+            ' Nothing, and integer callers 0.
             res = GetPrivateProfileString(appName, keyName, "", sb, sb.Capacity, settingsIni)
 
-            If CObj(sb.ToString) Is GetType(String) Then
+            If sb.Length > 0 Then
 
                 If returnType = "integer" Then
 
-                    Return sb
+                    Return CInt(sb.ToString)
 
                 Else
 

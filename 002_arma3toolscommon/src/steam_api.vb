@@ -103,7 +103,7 @@ Public Class steam_api
     ''' </summary>
     Public Shared Function decodeVDF(ByVal file As String)
         If My.Computer.FileSystem.FileExists(file) Then
-            Return JSON.decode(IO.File.ReadAllText(file))
+            Return JSON.decode(System.IO.File.ReadAllText(file))
         End If
 
         Return Nothing
