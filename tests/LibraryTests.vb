@@ -115,11 +115,13 @@ Public Class LibraryTests
     End Sub
 
     <Fact>
-    Public Sub DecodeVdfReadsJson()
-        Dim file As String = tempFile("app.json")
+    Public Sub DecodeVdfReadsKeyValues()
+        Dim file As String = tempFile("appmanifest.acf")
         Assert.Null(steam_api.decodeVDF(file))
-        System.IO.File.WriteAllText(file, "{""appid"": 107410}")
-        Assert.Equal(107410, CInt(steam_api.decodeVDF(file)("appid")))
+        System.IO.File.WriteAllText(file, """AppState"" {" & vbLf & vbTab & """appid""" & vbTab & """107410""" & vbLf & """UserConfig"" { ""language"" ""english"" }" & vbLf &
+                                    """installdir"" ""C:\\Games\\Arma 3"" // a comment" & vbLf & "}")
+        Dim app = steam_api.decodeVDF(file)("AppState")
+        Assert.Equal({"107410", "english", "C:\Games\Arma 3"}, {CStr(app("appid")), CStr(app("UserConfig")("language")), CStr(app("installdir"))})
     End Sub
 
     <Fact>

@@ -61,6 +61,10 @@ Public Class MainTests
         Assert.Equal({"4 KB", "2", "8", "44100 Hz", "True"}, labels())
         Assert.Equal(44100D, rate.Value)
 
+        wav(48000, 16, 1)
+        Assert.Equal("48000 Hz", form.Controls("Label7").Text)
+        Assert.Equal(44100D, rate.Value)
+
         form.Controls("src").Text = Path.Combine(Path.GetTempPath(), "missing.wav")
         Assert.False(form.Controls("btn_Convert").Enabled)
     End Sub

@@ -118,8 +118,10 @@ Public Class Main
         Label7.Text = soundFile.SampleRateHz.ToString() & " Hz"
         Label8.Text = soundFile.IsStereo.ToString()
         ' NumericUpDown only accepts 8000 to 44100, so a file sampled outside that range (for
-        ' example 48000 Hz) makes this assignment throw.
-        resampleRate.Value = soundFile.SampleRateHz
+        ' example 48000 Hz) takes the nearest rate the box allows.
+        resampleRate.Value = Math.Min(Math.Max(soundFile.SampleRateHz, resampleRate.Minimum), resampleRate.Maximum)
+        ' An unchanged value raises no ValueChanged, so the box is enabled and coloured here too.
+        resampleRate_ValueChanged(resampleRate, EventArgs.Empty)
     End Sub
 
     Private Sub resampleRate_ValueChanged(sender As Object, e As EventArgs) Handles resampleRate.ValueChanged

@@ -98,12 +98,22 @@ Public Class steam_api
 
 
     ''' <summary>
-    ''' Returns Nothing when the file does not exist. Otherwise the whole file text goes to
-    ''' JSON.decode, and its result is returned as Object.
+    ''' Returns Nothing when the file does not exist. Otherwise the file's quoted keys, values and
+    ''' braces are written as JSON (comments dropped) for JSON.decode, and its result is returned
+    ''' as Object.
     ''' </summary>
     Public Shared Function decodeVDF(ByVal file As String)
         If My.Computer.FileSystem.FileExists(file) Then
-            Return JSON.decode(System.IO.File.ReadAllText(file))
+            Dim isKey As Boolean = True
+            Return JSON.decode("{" & Text.RegularExpressions.Regex.Replace(System.IO.File.ReadAllText(file), """(?:[^""\\]|\\.)*""|[{}]|//.*",
+                Function(token)
+                    If token.Value.StartsWith("""") Then
+                        isKey = Not isKey
+                        Return token.Value & If(isKey, ",", ":")
+                    End If
+                    isKey = True
+                    Return If(token.Value = "}", "},", If(token.Value = "{", "{", ""))
+                End Function) & "}")
         End If
 
         Return Nothing
