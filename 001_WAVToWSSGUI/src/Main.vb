@@ -46,7 +46,6 @@ Public Class Main
             MsgBox("Cannot proceed, the source file is not valid: " & src.Text, MsgBoxStyle.Critical + vbOKOnly)
             Exit Sub
         End If
-        options = ""
         ' optDefault adds no depth flag; the radio group allows only one of d4 and d8.
         If optDb4.Checked = True Then
             options = " -d4 "
@@ -75,8 +74,6 @@ Public Class Main
         OpenFileSource.ShowHelp = True
         OpenFileSource.Title = "Select the file to convert"
         If (OpenFileSource.ShowDialog() = DialogResult.OK) Then
-            Dim srcFileInfo As FileInfo
-            srcFileInfo = New FileInfo(OpenFileSource.FileName)
             src.Text = OpenFileSource.FileName
 
             If Not File.Exists(src.Text) And src.Text <> "Path\To\Source\File" Then
@@ -89,7 +86,7 @@ Public Class Main
 
     End Sub
 
-    Private Sub help_Click_2(sender As Object, e As EventArgs) Handles help.Click
+    Private Sub help_Click(sender As Object, e As EventArgs) Handles help.Click
         Process.Start(wikiLink)
     End Sub
 
