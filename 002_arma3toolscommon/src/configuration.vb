@@ -27,14 +27,14 @@ Public Class configuration
     ''' This copies debugVar only at initialisation, so later changes to debugVar leave it
     ''' unchanged.
     ''' </summary>
-    Public Shared debugVarAtStartup As Boolean = IIf(debugVar, True, False)
+    Public Shared debugVarAtStartup As Boolean = debugVar
     Public Shared settingsIni As String = currentPath + "\settings.ini"
     Public Shared debugHasBeenCalled As Boolean = False
     ''' <summary>
     ''' Built once, so one run writes one log file. The day and hour are not zero-padded, and the
     ''' hour is 12-hour with no AM/PM marker.
     ''' </summary>
-    Public Shared logFile As String = (currentPath & "\Logs\Arma3ToolsLauncher_") & Format(Now, "yyyyMMd_hmmss").ToString & "-00" & ".rpt"
+    Public Shared logFile As String = currentPath & "\Logs\Arma3ToolsLauncher_" & Format(Now, "yyyyMMd_hmmss") & "-00" & ".rpt"
     Public Shared logFolder As String = currentPath & "\Logs"
     Public Shared logExtension As String = ".rpt"
     Public Shared logwriteToFile As Boolean = False

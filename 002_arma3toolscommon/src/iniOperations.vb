@@ -18,11 +18,9 @@ Public Class iniOperations
     ''' do not exist yet.
     ''' </summary>
     Public Shared Sub writeKey(appName As String, keyName As String, value As String, Optional isInteger As Boolean = False)
-        Dim iniWriteResult As Long
+        If TypeOf value Is String Then
 
-        If TypeOf (value) Is String Then
-
-            iniWriteResult = WritePrivateProfileString(appName, keyName, value, settingsIni)
+            WritePrivateProfileString(appName, keyName, value, settingsIni)
 
         End If
 
@@ -47,9 +45,9 @@ Public Class iniOperations
         iniPathToposeidon = readKey("thirdparty", "poseidonPath")
         iniPathToLog = readKey("Arma3Tools", "LogPath")
 
-        iniA3_User = CInt(readKey("Arma3", "A3_User", "integer"))
-        inimapFolders = CInt(readKey("Arma3Tools", "mapFolders", "integer"))
-        iniLog = CInt(readKey("Arma3Tools", "Log", "integer"))
+        iniA3_User = readKey("Arma3", "A3_User", "integer")
+        inimapFolders = readKey("Arma3Tools", "mapFolders", "integer")
+        iniLog = readKey("Arma3Tools", "Log", "integer")
         iniP_DriveUser = readKey("P_Drive", "P_DriveUser", "integer")
         iniP_DriveIsPersistent = readKey("P_Drive", "P_DriveIsPersistent", "integer")
 
