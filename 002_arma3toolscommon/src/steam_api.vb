@@ -131,21 +131,20 @@ Public Class steam_api
         ' here.
         strPath_to_installscript = gameInstallDir & "\installscript.vdf"
 
-        Dim kvsignatures As String = String.Empty
+        Dim installscript As String = String.Empty
 
         If My.Computer.FileSystem.FileExists(strPath_to_installscript) Then
             ' 1. let's read the installscript.vdf into mem
-            kvsignatures = My.Computer.FileSystem.ReadAllText(strPath_to_installscript)
+            installscript = My.Computer.FileSystem.ReadAllText(strPath_to_installscript)
             Dim fileArray As Array
             ' Splitting on double quotes leaves each quoted value as its own piece. The value
             ' wanted must be the last quoted string in the file.
-            fileArray = kvsignatures.Split(New [Char]() {""""c})
+            fileArray = installscript.Split(""""c)
 
             ' Example: text ending in "kvsignatures" "AB12" } splits to ..., "AB12", " }", so
             ' index Length-2 gives AB12. A file with no double quote yields one piece, and
             ' GetValue(-1) throws.
-            Dim output As String = fileArray.GetValue(fileArray.Length - 2)
-            Return output
+            Return fileArray.GetValue(fileArray.Length - 2)
 
         End If
         ' "ERROR" is the sentinel for a missing installscript.vdf. It is not an exception.
@@ -163,15 +162,14 @@ Public Class steam_api
         Public Shared Function outDated(ByVal pathTo_app_info As String, ByVal localKvsignatures As String) As Boolean
 
             Dim pos As Integer
-            Dim find, read As String
+            Dim read As String
 
             ' A missing app info file is always reported as outdated.
             If My.Computer.FileSystem.FileExists(pathTo_app_info) Then
                 read = My.Computer.FileSystem.ReadAllText(pathTo_app_info)
-                find = localKvsignatures
                 ' String.IndexOf(String) compares with the current culture. It returns -1 when the
                 ' signature is absent and 0 when localKvsignatures is empty.
-                pos = read.IndexOf(find)
+                pos = read.IndexOf(localKvsignatures)
                 debug.write(pos.ToString, "DEBUG", False)
                 ' Only a match after the first character counts as current. Position 0, including
                 ' an empty signature, and -1 both report outdated.
