@@ -11,16 +11,16 @@ Public Class define
 
         ''' <summary>
         ''' sender is late-bound, so any control with BackgroundImage and BackgroundImageLayout
-        ''' works; anything else fails at run time. Layout 3 is ImageLayout.Stretch.
+        ''' works; anything else fails at run time.
         ''' </summary>
         Public Shared Sub Help(ByRef sender As Object)
             sender.BackgroundImage = My.Resources.ico_help
-            sender.BackgroundImageLayout = 3
+            sender.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
         End Sub
 
         Public Shared Sub info(ByRef sender As Object)
             sender.BackgroundImage = My.Resources.ico_info
-            sender.BackgroundImageLayout = 3
+            sender.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
         End Sub
 
     End Class
